@@ -1,0 +1,59 @@
+Public Class Port
+    Private Sub rb3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb3.CheckedChanged
+        Try
+            If rb3.Checked = True Then
+                txtCustom.Visible = True
+                lcustom.Visible = True
+            Else
+                txtCustom.Visible = False
+                lcustom.Visible = False
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub btnAddPort_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddPort.Click
+        Try
+            If txtPort.Text.Length > 0 And cmbProt1.Text.Length > 0 And txtRule.Text.Length > 0 Then
+                Dim currentPort As NetFwTypeLib.INetFwOpenPort = XPSP2Wrapper.CreateOpenPort()
+                currentPort.Name() = txtRule.Text
+                ' Non-numeric text makes CInt throw; the catch swallows it, so no rule is added.
+                currentPort.Port() = CInt(txtPort.Text)
+                If cbEnabled.Checked = True Then
+                    currentPort.Enabled() = True
+                Else
+                    currentPort.Enabled() = False
+                End If
+
+                If rb2.Checked = True Then
+                    currentPort.Scope() = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_ALL
+                ElseIf rb1.Checked = True Then
+                    currentPort.Scope() = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_LOCAL_SUBNET
+                ElseIf (rb3.Checked = True And txtCustom.Text.Length > 0) Then
+                    currentPort.Scope() = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_CUSTOM
+                    currentPort.RemoteAddresses() = txtCustom.Text
+                End If
+
+                Dim ptcl As String
+                ptcl = cmbProt1.Text
+                ' The combo box is editable, so any text other than exactly "TCP" or "UDP" leaves
+                ' Protocol as created.
+                If ptcl = "TCP" Then
+                    currentPort.Protocol() = NetFwTypeLib.NET_FW_IP_PROTOCOL_.NET_FW_IP_PROTOCOL_TCP
+                ElseIf ptcl = "UDP" Then
+                    currentPort.Protocol() = NetFwTypeLib.NET_FW_IP_PROTOCOL_.NET_FW_IP_PROTOCOL_UDP
+                End If
+                'add the port to the collection      
+                MainForm.oProfile.GloballyOpenPorts().Add(currentPort)
+            Else
+                MsgBox("Information missing")
+            End If
+        Catch ex As Exception
+
+        End Try
+        ' This runs after the Try block, so the dialog closes in every case, including missing
+        ' input or an error.
+        Me.Close()
+    End Sub
+
+End Class

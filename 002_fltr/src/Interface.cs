@@ -1,0 +1,69 @@
+using System;
+using System.Runtime.InteropServices;
+using System.Security;
+
+/// <summary>
+/// The attribute skips the runtime security stack walk on every call into the native filter
+/// functions declared below.
+/// </summary>
+[SuppressUnmanagedCodeSecurityAttribute]
+class Module
+{
+	[DllImport("iphlpapi.dll", SetLastError=true)]
+	public static extern unsafe uint PfDeleteInterface(void *p0);
+	[DllImport("iphlpapi.dll", SetLastError=true)]
+	public static extern unsafe uint PfBindInterfaceToIPAddress(void *p0, int p1, byte *p2);
+	[DllImport("iphlpapi.dll", SetLastError=true)]
+	public static extern unsafe uint PfCreateInterface(uint p0, int p1, int p2, int p3, int p4, void ** p5);
+	[DllImport("iphlpapi.dll", SetLastError=true)]
+	public static extern unsafe uint PfAddFiltersToInterface(void *p0, uint p1, _PF_FILTER_DESCRIPTOR *p2, uint p3, _PF_FILTER_DESCRIPTOR *p4, void ** p5);
+	[DllImport("iphlpapi.dll", SetLastError=true)]
+	public static extern unsafe uint PfAddGlobalFilterToInterface(void *p0, int p1);
+	[DllImport("iphlpapi.dll", SetLastError=true)]
+	public static extern unsafe uint PfRemoveFiltersFromInterface(void *p0, uint p1, _PF_FILTER_DESCRIPTOR *p2, uint p3, _PF_FILTER_DESCRIPTOR *p4);
+	[DllImport("iphlpapi.dll", SetLastError=true)]
+	public static extern unsafe uint PfRemoveGlobalFilterFromInterface(void *p0, int p1);
+	[DllImport("iphlpapi.dll", SetLastError=true)]
+	public static extern unsafe uint PfUnBindInterface(void *p0);
+}// end of class Module
+
+namespace fltr {
+	using System;
+	using System.Runtime.InteropServices;
+
+	/// <summary>
+	/// Summary description for Interface.
+	/// </summary>
+	class Interface 
+	{
+		/// <summary>
+		/// interface handler.
+		/// </summary>
+		public unsafe void **hInterface;
+
+		/// <summary>
+		/// A new Interface holds no handle; Create must succeed before any filter call dereferences
+		/// hInterface.
+		/// </summary>
+		public unsafe Interface()
+		{
+			hInterface = null;
+		}
+
+		/// <summary>
+		/// Frees the interface handle.
+		/// </summary>
+		protected unsafe void finalize()
+		{	
+			// The handle slot is only freed when one was allocated, so an instance that never got
+			// a handle is left alone.
+			if(hInterface != null)
+			{
+				// hInterface points to memory from the unmanaged heap that stores the filter
+				// handle, so the slot itself is released with FreeHGlobal.
+				IntPtr pw = new IntPtr( (void **) this.hInterface );
+				Marshal.FreeHGlobal(pw);			
+			}
+		}
+	} //end of Interface class
+} // end of fltr namespace
