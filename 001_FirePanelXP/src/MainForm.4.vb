@@ -184,7 +184,7 @@ Partial Public Class MainForm
     Private Sub updateCheck()
         Try
             Dim updater As New System.Net.WebClient
-            updater.DownloadFile("http://vendor.example:8080/updates/updater.txt", "updater.txt")
+            updater.DownloadFile(System.Configuration.ConfigurationManager.AppSettings("UpdateUrl"), "updater.txt")
 
             FileOpen(2, "updater.txt", OpenMode.Input, OpenAccess.Read, OpenShare.Default)
             Dim strComParser20 As String = LineInput(2)

@@ -47,7 +47,7 @@ Partial Public Class MainForm
             lvStat.Items.Add(New ListViewItem(New String() {"Segments Sent", TcpStats.dwOutSegs.ToString, ""}))
             lvStat.Items.Add(New ListViewItem(New String() {"Segments Retransmitted", TcpStats.dwRetransSegs.ToString, ""}))
             lvStat.Items.Add(New ListViewItem(New String() {"Errors Received", TcpStats.dwInErrs.ToString, ""}))
-            lvStat.Items.Add(New ListViewItem(New String() {"Segments Transmitted with the Reset Flag", TcpStats.dwRetransSegs.ToString, ""}))
+            lvStat.Items.Add(New ListViewItem(New String() {"Segments Transmitted with the Reset Flag", TcpStats.dwOutRsts.ToString, ""}))
             lvStat.Items.Add(New ListViewItem(New String() {"Established Connections", TcpStats.dwNumConns.ToString, ""}))
             GetUdpStats()
             lvStat.Items.Add(New ListViewItem(New String() {"Datagrams Received", UdpStats.dwInDatagrams.ToString, ""}))  'review the datagrams sent and received, and
@@ -326,7 +326,7 @@ Partial Public Class MainForm
     ''' Seeds are untyped, so the arithmetic is late-bound. Each Hex result must be at least 6
     ''' digits for Substring(1, 5), and 5 for Substring(0, 5); shorter results throw.
     ''' </summary>
-    Public Function ComputeCode(ByVal username As String, ByVal seed1, ByVal seed2, ByVal seed3, ByVal seed4) As String
+    Public Function ComputeCode(ByVal username As String, ByVal seed1 As Object, ByVal seed2 As Object, ByVal seed3 As Object, ByVal seed4 As Object) As String
         Dim l As String
 
         ' An empty username throws here. A one-character name also fails below, since Length / 2 =
@@ -426,7 +426,7 @@ Partial Public Class MainForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub btnr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnr.Click
+    Private Sub btnr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _registerButton.Click
         PromptRegistration()
     End Sub
 

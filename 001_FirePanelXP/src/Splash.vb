@@ -10,16 +10,13 @@ Public NotInheritable Class XPSP2Wrapper
     End Sub
 
     ''' <summary>
-    ''' Each call builds a new manager from its CLSID; CreateInstance throws if that COM class
+    ''' Each call builds a new manager from its ProgId; CreateObject throws if that class
     ''' cannot be created here.
     ''' </summary>
     Public Shared Function GetFwMgr() As INetFwMgr
-        Dim objectType As Type
         Dim returnValue As INetFwMgr
-        Dim typeGuid As New System.Guid("{304CE942-6E39-40D8-943A-B913C40C9CD4}")
-        objectType = Type.GetTypeFromCLSID(typeGuid)
         Dim res As Object
-        res = Activator.CreateInstance(objectType)
+        res = CreateObject("HNetCfg.FwMgr")
         returnValue = DirectCast(res, INetFwMgr)
         Return returnValue
     End Function
@@ -38,12 +35,9 @@ Public NotInheritable Class XPSP2Wrapper
     'to be set before it can be added to the Authorized applcations collection.
     Public Shared Function CreateAuthorizedApplication() As INetFwAuthorizedApplication
         ' The new entry is not attached to the firewall until it is added to a collection.
-        Dim objectType As Type
         Dim returnValue As INetFwAuthorizedApplication
-        Dim typeGuid As New System.Guid("{EC9846B3-2762-4A6B-A214-6ACB603462D2}")
-        objectType = Type.GetTypeFromCLSID(typeGuid)
         Dim res As Object
-        res = Activator.CreateInstance(objectType)
+        res = CreateObject("HNetCfg.FwAuthorizedApplication")
         returnValue = DirectCast(res, INetFwAuthorizedApplication)
         Return returnValue
     End Function
@@ -51,12 +45,9 @@ Public NotInheritable Class XPSP2Wrapper
     'INetFwOpenPort type requires Port to be set before it can be added to 
     'the GloballyOpenPorts collection.
     Public Shared Function CreateOpenPort() As INetFwOpenPort
-        Dim objectType As Type
         Dim returnValue As INetFwOpenPort
-        Dim typeGuid As New System.Guid("{0CA545C6-37AD-4A6C-BF92-9F7610067EF5}")
-        objectType = Type.GetTypeFromCLSID(typeGuid)
         Dim res As Object
-        res = Activator.CreateInstance(objectType)
+        res = CreateObject("HNetCfg.FWOpenPort")
         returnValue = DirectCast(res, INetFwOpenPort)
         Return returnValue
     End Function

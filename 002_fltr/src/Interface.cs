@@ -51,6 +51,26 @@ namespace fltr {
 		}
 
 		/// <summary>
+		/// Allocates the handle slot on the unmanaged heap, creates the filter interface into it and
+		/// binds it to the IPv4 address; returns the native result, 0 for success.
+		/// </summary>
+		public unsafe uint Create(System.Net.IPAddress ip)
+		{
+			hInterface = (void **) Marshal.AllocHGlobal(sizeof(void *)).ToPointer();
+			uint retv = Module.PfCreateInterface(0, PF_ACTION_FORWARD, PF_ACTION_FORWARD, 0, 0, hInterface);
+			if(retv != 0)
+				return retv;
+			byte[] address = ip.GetAddressBytes();
+			fixed(byte *pAddress = address)
+			{
+				return Module.PfBindInterfaceToIPAddress(*hInterface, PF_IPV4, pAddress);
+			}
+		}
+
+		private const int PF_ACTION_FORWARD = 0;
+		private const int PF_IPV4 = 0;
+
+		/// <summary>
 		/// Frees the interface handle.
 		/// </summary>
 		protected unsafe void finalize()
