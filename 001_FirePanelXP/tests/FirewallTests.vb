@@ -1,0 +1,116 @@
+Public Class FirewallTests
+
+    <Fact>
+    Public Sub StartShowsTheTrialAndCloseHidesToTheTray()
+        Dim panel As New Panel()
+        Assert.StartsWith("Day ", panel.Form.lTimes2.Text)
+        Assert.Contains("of a 30-day trial period.", panel.Form.lTimes2.Text)
+        Assert.True(panel.Form.sysicon.Visible)
+        panel.Form.Close()
+        Assert.False(panel.Form.Visible)
+        Assert.False(panel.Form.IsDisposed)
+        panel.Dispose()
+        Assert.True(panel.Form.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub ProgramsAddAndRemove()
+        Using panel As New Panel()
+            panel.Tab("Programs")
+            Dim path As String = "/opt/test/" & Guid.NewGuid().ToString() & ".exe"
+            panel.ClickWithDialog(panel.Form.miAddProg, Sub(f)
+                                                            Dim dialog As Prog = CType(f, Prog)
+                                                            dialog.txtRule1.Text = "Test program"
+                                                            dialog.txtPath.Text = path
+                                                            dialog.CustomScopeRadio.Checked = True
+                                                            dialog.txtCustom1.Text = "10.1.2.3"
+                                                            dialog.btnAddProg.PerformClick()
+                                                        End Sub)
+            Dim row As ListViewItem = panel.Form.lvProg.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = path)
+            Assert.Equal(New String() {"Test program", path, "10.1.2.3", "Enabled", path}, row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray())
+
+            row.Selected = True
+            panel.Form.miRemProg.PerformClick()
+            Assert.DoesNotContain(panel.Rows(panel.Form.lvProg), Function(r) r(1) = path)
+            Assert.DoesNotContain(MainForm.oProfile.AuthorizedApplications.Cast(Of INetFwAuthorizedApplication), Function(a) a.ProcessImageFileName = path)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProgramsAddRefusesAnEmptyNameOrPath()
+        Using panel As New Panel()
+            panel.Tab("Programs")
+            Dim before As Integer = panel.Form.lvProg.Items.Count
+            panel.ClickWithDialog(panel.Form.miAddProg, Sub(f)
+                                                            CType(f, Prog).txtPath.Text = "/opt/test/unnamed.exe"
+                                                            CType(f, Prog).btnAddProg.PerformClick()
+                                                        End Sub)
+            Assert.Equal({"Path or Name problem"}, panel.Messages)
+            Assert.Equal(before, panel.Form.lvProg.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PortsAddRemoveAndMissingField()
+        Using panel As New Panel()
+            panel.Tab("Ports")
+            panel.ClickWithDialog(panel.Form.miAddPort, Sub(f)
+                                                            Dim dialog As Port = CType(f, Port)
+                                                            dialog.txtRule.Text = "Test port"
+                                                            dialog.txtPort.Text = "4711"
+                                                            dialog.cmbProt1.Text = "UDP"
+                                                            dialog.rb1.Checked = True
+                                                            dialog.btnAddPort.PerformClick()
+                                                        End Sub)
+            Dim row As ListViewItem = panel.Form.lvPort.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "4711")
+            Assert.Equal(New String() {"Test port", "4711", "UDP", "LocalSubnet", "Enabled"}, row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray())
+
+            panel.ClickWithDialog(panel.Form.miAddPort, Sub(f)
+                                                            CType(f, Port).txtRule.Text = "No port number"
+                                                            CType(f, Port).btnAddPort.PerformClick()
+                                                        End Sub)
+            Assert.Equal({"Information missing"}, panel.Messages)
+
+            panel.Form.lvPort.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "4711").Selected = True
+            panel.Form.miRemPort.PerformClick()
+            Assert.DoesNotContain(panel.Rows(panel.Form.lvPort), Function(r) r(1) = "4711")
+            Assert.Empty(MainForm.oProfile.GloballyOpenPorts.Cast(Of INetFwOpenPort).Where(Function(p) p.Port = 4711))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ServicesEditEnablesAndRestrictsAService()
+        Using panel As New Panel()
+            panel.Tab("Services")
+            Assert.Equal(3, panel.Form.lvServ.Items.Count)
+            panel.ClickWithDialog(panel.Form.miEdit, Sub(f)
+                                                         Dim dialog As FirewallServicesForm = CType(f, FirewallServicesForm)
+                                                         dialog.cbRDE.Checked = Not dialog.cbRDE.Checked
+                                                         dialog.cbRDELS.Checked = Not dialog.cbRDELS.Checked
+                                                         dialog.bClose.PerformClick()
+                                                     End Sub)
+            Dim service As INetFwService = MainForm.oProfile.Services.Item(NET_FW_SERVICE_TYPE_.NET_FW_SERVICE_REMOTE_DESKTOP)
+            Dim row As String() = panel.Rows(panel.Form.lvServ).Single(Function(r) r(0) = service.Name)
+            Assert.Equal(If(service.Scope = NET_FW_SCOPE_.NET_FW_SCOPE_LOCAL_SUBNET, "LocalSubnet", "*"), row(1))
+            Assert.Equal(If(service.Enabled, "Enabled", "Disabled"), row(2))
+            Assert.Equal("TCP: 3389", row(4))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OptionsShowAndWriteTheProfile()
+        Using panel As New Panel()
+            MainForm.oProfile.IcmpSettings.AllowRedirect = True
+            panel.Tab("Options")
+            Assert.True(panel.Form.RedirectBox.Checked)
+            Assert.Equal(MainForm.oProfile.FirewallEnabled, panel.Form.cbFE.Checked)
+
+            panel.Form.RedirectBox.Checked = False
+            panel.Form.cbFE.Checked = Not panel.Form.cbFE.Checked
+            panel.Form.RemoteAdminBox.Checked = True
+            Assert.False(MainForm.oProfile.IcmpSettings.AllowRedirect)
+            Assert.Equal(panel.Form.cbFE.Checked, MainForm.oProfile.FirewallEnabled)
+            Assert.True(MainForm.oProfile.RemoteAdminSettings.Enabled)
+        End Using
+    End Sub
+End Class
