@@ -320,10 +320,10 @@ Partial Public Class MainForm
             rows = Split(strlog, vbLf) 'separates each row as an element of the array
             sws.Close()
             If updates = False Then
-                first = 6  'start at 6 to get rid of headers
+                first = 6  'start at 6 to get rid of headers, on every read
                 updates = True
             Else
-                first = 0
+                first = 6
             End If
             last = (rows.Length - 2)
             If last > 100 Then
