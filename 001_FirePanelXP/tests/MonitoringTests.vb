@@ -98,6 +98,18 @@ Public Class MonitoringTests
     End Sub
 
     <Fact>
+    Public Sub KillProcessRefusesTheIdleAndSystemProcesses()
+        Using panel As New Panel()
+            panel.Tab("Connections")
+            For Each text As String In {"0 Idle", "4 System"}
+                panel.Form.tvConn.SelectedNode = panel.Form.tvConn.Nodes.Add(text)
+                panel.Form.miKill.PerformClick()
+            Next
+            Assert.Equal({"Process Already Ended", "Access Denied: System Service"}, panel.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StatsShowThisMachinesCountersRisingWithTraffic()
         Using panel As New Panel()
             panel.Tab("Stats")
