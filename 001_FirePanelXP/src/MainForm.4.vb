@@ -319,12 +319,7 @@ Partial Public Class MainForm
             position = fs2.Position
             rows = Split(strlog, vbLf) 'separates each row as an element of the array
             sws.Close()
-            If updates = False Then
-                first = 6  'start at 6 to get rid of headers, on every read
-                updates = True
-            Else
-                first = 6
-            End If
+            first = 6  'start at 6 to get rid of headers, on every read
             last = (rows.Length - 2)
             If last > 100 Then
                 first = last - 99
