@@ -101,6 +101,7 @@ Partial Public Class MainForm
             End If
         End If
         'end trial code
+        If [Override] Then Exit Sub
 
         'code for admin check
         Dim domain As AppDomain = System.Threading.Thread.GetDomain()
@@ -231,6 +232,7 @@ Partial Public Class MainForm
             If Name = "" Then
                 [Override] = True
                 Me.Close()
+                Exit Sub
             End If
 
             Dim Key As String = InputBox("Please input key here:")
@@ -263,6 +265,7 @@ Partial Public Class MainForm
                 Me.Hide()
                 Me.WindowState = FormWindowState.Minimized
             Else
+                Me.Show()
                 Me.WindowState = FormWindowState.Normal
                 Me.ShowInTaskbar = True
             End If

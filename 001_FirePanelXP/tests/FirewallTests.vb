@@ -1,3 +1,6 @@
+Imports System.Reflection
+Imports Microsoft.Win32
+
 Public Class FirewallTests
 
     <Fact>
@@ -9,8 +12,37 @@ Public Class FirewallTests
         panel.Form.Close()
         Assert.False(panel.Form.Visible)
         Assert.False(panel.Form.IsDisposed)
+        GetType(NotifyIcon).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(panel.Form.sysicon, {EventArgs.Empty})
+        Assert.True(panel.Form.Visible)
         panel.Dispose()
         Assert.True(panel.Form.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub AnExpiredTrialAnsweredCancelEndsTheProgram()
+        Dim key As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Windows")
+        Dim firstrun As Object = key.GetValue("firstrun")
+        key.SetValue("firstrun", Date.Today.AddDays(-40))
+        Try
+            Using panel As New Panel()
+                Assert.Equal({"Your trial period has expired, please enter your registration info."}, panel.Messages)
+                Assert.True(panel.Form.IsDisposed)
+                ' The start went no further: the trial text is never set.
+                Assert.Empty(panel.Form.lTimes2.Text)
+            End Using
+        Finally
+            If firstrun Is Nothing Then key.DeleteValue("firstrun") Else key.SetValue("firstrun", firstrun)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EnterLicenseInfoWithAnEmptyNameEndsTheProgram()
+        Using panel As New Panel()
+            panel.Tab("About")
+            panel.Form._registerButton.PerformClick()
+            Assert.Equal({"Please input registered name here:"}, panel.Messages)
+            Assert.True(panel.Form.IsDisposed)
+        End Using
     End Sub
 
     <Fact>

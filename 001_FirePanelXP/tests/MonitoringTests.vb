@@ -12,20 +12,27 @@ Public Class MonitoringTests
 
     ''' <summary>The update server's stand-in: a static HTTP server on 127.0.0.1 serving the folder.</summary>
     Private Shared Function StartHttpServer(ByVal folder As String, ByVal port As Integer) As Process
-        Dim server As Process = Process.Start(New ProcessStartInfo("python3", "-m http.server " & port & " --bind 127.0.0.1") With {.WorkingDirectory = folder, .UseShellExecute = False})
-        For attempt As Integer = 1 To 100
-            If ListeningPort(server.Id) > 0 Then Return server
-            Thread.Sleep(100)
-        Next
-        Throw New TimeoutException("the HTTP server did not start")
+        Return StartListening("-m http.server " & port & " --bind 127.0.0.1", folder, 1)
     End Function
 
-    Private Shared Function ListeningPort(ByVal pid As Integer) As Integer
-        Dim output As String = Process.Start(New ProcessStartInfo("ss", "-tlnpH") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
-        For Each line As String In output.Split(ControlChars.Lf).Where(Function(l) l.Contains("pid=" & pid & ","))
-            Return CInt(line.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)(3).Split(":"c).Last())
+    ''' <summary>
+    ''' Starts python3 with the arguments and waits until it listens on that many TCP ports. Mono
+    ''' names a process that it started, or looked up before python3 ran, by its full path, so sh
+    ''' starts it and it is looked up once it listens: the panel then names it as any other process.
+    ''' </summary>
+    Private Shared Function StartListening(ByVal arguments As String, ByVal folder As String, ByVal sockets As Integer) As Process
+        Dim shell As Process = Process.Start(New ProcessStartInfo("sh", "-c ""python3 " & arguments & " & echo $!; wait""") With {.WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim pid As Integer = CInt(shell.StandardOutput.ReadLine())
+        For attempt As Integer = 1 To 100
+            If ListeningPorts(pid).Count = sockets Then Return Process.GetProcessById(pid)
+            Thread.Sleep(100)
         Next
-        Return 0
+        Throw New TimeoutException("the server did not start")
+    End Function
+
+    Private Shared Function ListeningPorts(ByVal pid As Integer) As List(Of Integer)
+        Dim output As String = Process.Start(New ProcessStartInfo("ss", "-tlnpH") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Return output.Split(ControlChars.Lf).Where(Function(l) l.Contains("pid=" & pid & ",")).Select(Function(l) CInt(l.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)(3).Split(":"c).Last())).ToList()
     End Function
 
     Private Shared Function Row(ByVal panel As Panel, ByVal list As ListView, ByVal label As String) As String
@@ -71,13 +78,17 @@ Public Class MonitoringTests
 
     <Fact>
     Public Sub ConnectionsShowProcessesExpandCollapseAndKill()
-        Dim server As Process = StartHttpServer(TempFolder(), 0)
-        Dim port As Integer = ListeningPort(server.Id)
+        ' One process listening on two sockets.
+        Dim folder As String = TempFolder()
+        File.WriteAllText(Path.Combine(folder, "listen.py"), "import socket, time" & vbLf & "s = [socket.create_server(('127.0.0.1', 0)) for i in range(2)]" & vbLf & "time.sleep(60)" & vbLf)
+        Dim server As Process = StartListening("listen.py", folder, 2)
+        Dim ports As List(Of Integer) = ListeningPorts(server.Id)
         Dim moduleName As String = server.MainModule.ModuleName
         Using panel As New Panel()
             panel.Tab("Connections")
             Dim nodes As List(Of TreeNode) = panel.Form.tvConn.Nodes.Cast(Of TreeNode).Where(Function(n) n.Text.StartsWith(server.Id & " ")).ToList()
-            Assert.Contains(nodes.SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)), Function(n) n.Text = "TCP  127.0.0.1:" & port)
+            Assert.Equal(server.Id & " " & server.MainModule.FileName, Assert.Single(nodes).Text)
+            Assert.Equal(ports.Select(Function(p) "TCP  127.0.0.1:" & p).OrderBy(Function(t) t), nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).OrderBy(Function(t) t))
 
             panel.Form.miExpand.PerformClick()
             Assert.True(nodes(0).IsExpanded)

@@ -1,8 +1,9 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Starts MainForm as the program does and answers what it opens: message boxes are recorded and
-''' answered No, and the next dialog is handed to the action given with OnDialog.
+''' Starts MainForm as the program does and answers what it opens: message boxes and input boxes
+''' are recorded and answered No (an input box then returns ""), and the next dialog is handed to
+''' the action given with ClickWithDialog.
 ''' </summary>
 Friend Class Panel
     Implements IDisposable
@@ -37,6 +38,9 @@ Friend Class Panel
         For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
             If open.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open)))
+                open.DialogResult = DialogResult.No
+            ElseIf open.GetType() Is GetType(Form) AndAlso open.Modal Then
+                Messages.Add(open.Controls.OfType(Of Label).Single().Text)
                 open.DialogResult = DialogResult.No
             ElseIf pendingDialog IsNot Nothing AndAlso open.Modal AndAlso Not TypeOf open Is splash Then
                 ' Posted, so that a message box the action opens is answered by a later tick.
