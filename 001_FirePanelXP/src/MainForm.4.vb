@@ -133,7 +133,7 @@ Partial Public Class MainForm
                 _fileWatcher.Filter = "pfirewall.log"
                 _fileWatcher.IncludeSubdirectories = False
                 _fileWatcher.InternalBufferSize = 8192
-                _fileWatcher.NotifyFilter = IO.NotifyFilters.LastAccess
+                _fileWatcher.NotifyFilter = IO.NotifyFilters.LastWrite Or IO.NotifyFilters.Size
                 AddHandler _fileWatcher.Changed, AddressOf OnChanged
                 _fileWatcher.EndInit()
             Catch ex As Exception
@@ -193,13 +193,15 @@ Partial Public Class MainForm
             Dim strComParser20c As String = LineInput(2)
             FileClose(2)
 
-            If strComParser20 > Application.ProductVersion Then
+            If New Version(strComParser20) > New Version(Application.ProductVersion) Then
                 'a newer version is available...prompt user to download
                 Dim V As New System.Net.WebClient
                 Try
                     Dim answer As MsgBoxResult = MsgBox("Version " & strComParser20 & " is available..." & vbNewLine & _
                                                 "Would you like to install now?", MsgBoxStyle.YesNo)
                     If answer = MsgBoxResult.Yes Then
+                        'the download is kept in the current folder under its bare file name, and started from there
+                        strComParser20c = Path.GetFullPath(Path.GetFileName(strComParser20c))
                         V.DownloadFile(strComParser20b, strComParser20c)
                         Process.Start(strComParser20c)
                         [Override] = True
@@ -210,9 +212,9 @@ Partial Public Class MainForm
                 Catch ex As Exception
                     lUpdate.Text = "Error retrieving update info."
                 End Try
-            ElseIf strComParser20 = Application.ProductVersion Then
+            ElseIf New Version(strComParser20) = New Version(Application.ProductVersion) Then
                 lUpdate.Text = "There is currently no update."
-            ElseIf strComParser20 < Application.ProductVersion Then
+            ElseIf New Version(strComParser20) < New Version(Application.ProductVersion) Then
                 lUpdate.Text = "Your build is newer than the current release."
             Else
                 lUpdate.Text = "Error retrieving update info."
@@ -324,7 +326,7 @@ Partial Public Class MainForm
             sws.Close()
             first = 6  'start at 6 to get rid of headers, on every read
             last = (rows.Length - 2)
-            If last > 100 Then
+            If last - 99 > first Then
                 first = last - 99
             End If
             For row = first To last  'for each row
@@ -420,7 +422,11 @@ Partial Public Class MainForm
                 lineoflogs = stroutput22.Split(New Char() {"="c}) 'creates array of columns
                 'If Column 3+ is not a valid PID then a single "_ " (ie: TCP 127.0.0.1:1029 Listening) exists and PID <> localIpAddress:Port
                 Try : pid = Process.GetProcessById(CInt(lineoflogs(4)))
-                Catch ex As Exception : pid = Process.GetProcessById(CInt(lineoflogs(3)))
+                Catch ex As Exception
+                    'a process that has ended since netstat ran is left out
+                    Try : pid = Process.GetProcessById(CInt(lineoflogs(3)))
+                    Catch ex2 As Exception : Continue For
+                    End Try
                 End Try
 
                 'Check Nodes here and add if needed

@@ -202,6 +202,7 @@ Partial Public Class MainForm
                     ' and the item still gets a row.
                     ImageList3.Images.Add(ImageList2.Images(0))
                     _currentItem = lvProg.Items.Add(app.Name, nIndex2)
+                    nIndex2 += 1
                 End Try
                 _currentItem.SubItems.Add(app.ProcessImageFileName)
                 Select Case app.Scope
@@ -371,8 +372,7 @@ Partial Public Class MainForm
             End If
             Dim myProc As Process
             myProc = Process.GetProcessById(ProcID)
-            ' MainModule can throw for processes this account cannot open; the Catch then ends the
-            ' handler with no message.
+            ' MainModule can throw for processes this account cannot open; the error is then shown.
             s = myProc.MainModule.ModuleName
             ' These two are refused by module name alone, wherever the executable lives.
             If s = "lsass.exe" Or s = "svchost.exe" Then
@@ -383,6 +383,8 @@ Partial Public Class MainForm
                 ' The connection tree is rebuilt so the ended process disappears from it.
                 connections()
             End If
+        Catch ex As System.ComponentModel.Win32Exception
+            MsgBox(ex.Message)
         Catch ex As Exception
         End Try
     End Sub

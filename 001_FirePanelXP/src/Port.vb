@@ -14,10 +14,10 @@ Public Class Port
     End Sub
     Private Sub btnAddPort_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddPort.Click
         Try
-            If txtPort.Text.Length > 0 And cmbProt1.Text.Length > 0 And txtRule.Text.Length > 0 Then
+            If txtPort.Text.Length > 0 And cmbProt1.Text.Length > 0 And txtRule.Text.Length > 0 And (rb3.Checked = False Or txtCustom.Text.Length > 0) Then
                 Dim currentPort As NetFwTypeLib.INetFwOpenPort = XPSP2Wrapper.CreateOpenPort()
                 currentPort.Name() = txtRule.Text
-                ' Non-numeric text makes CInt throw; the catch swallows it, so no rule is added.
+                ' Non-numeric text makes CInt throw; the catch shows the error, so no rule is added.
                 currentPort.Port() = CInt(txtPort.Text)
                 If cbEnabled.Checked = True Then
                     currentPort.Enabled() = True
@@ -47,12 +47,13 @@ Public Class Port
                 MainForm.oProfile.GloballyOpenPorts().Add(currentPort)
             Else
                 MsgBox("Information missing")
+                Exit Sub
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
-        ' This runs after the Try block, so the dialog closes in every case, including missing
-        ' input or an error.
+        ' Reached only after an add: missing input or an error keeps the dialog open with its input.
         Me.Close()
     End Sub
 

@@ -50,15 +50,20 @@ Public Class Prog
                 ElseIf CustomScopeRadio.Checked = True And txtCustom1.Text.Length > 0 Then
                     appName.Scope = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_CUSTOM
                     appName.RemoteAddresses = txtCustom1.Text
+                Else
+                    MsgBox("Custom IP or Range problem")
+                    Exit Sub
                 End If
                 MainForm.oProfile.AuthorizedApplications.Add(appName)
             Catch ex As Exception
+                MsgBox(ex.Message)
+                Exit Sub
             End Try
         Else
             MsgBox("Path or Name problem")
+            Exit Sub
         End If
-        ' This runs on every path, so the dialog closes after the warning message as well as after
-        ' an add.
+        ' Reached only after an add: a warning or an error keeps the dialog open with its input.
         Close()
     End Sub
 

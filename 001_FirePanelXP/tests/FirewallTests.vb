@@ -69,15 +69,20 @@ Public Class FirewallTests
     End Sub
 
     <Fact>
-    Public Sub ProgramsAddRefusesAnEmptyNameOrPath()
+    Public Sub ProgramsAddRefusesAnEmptyNameOrPathOrCustomAddress()
         Using panel As New Panel()
             panel.Tab("Programs")
             Dim before As Integer = panel.Form.lvProg.Items.Count
             panel.ClickWithDialog(panel.Form.miAddProg, Sub(f)
-                                                            CType(f, Prog).txtPath.Text = "/opt/test/unnamed.exe"
-                                                            CType(f, Prog).btnAddProg.PerformClick()
+                                                            Dim dialog As Prog = CType(f, Prog)
+                                                            dialog.txtPath.Text = "/opt/test/unnamed.exe"
+                                                            dialog.btnAddProg.PerformClick()
+                                                            dialog.txtRule1.Text = "No custom address"
+                                                            dialog.CustomScopeRadio.Checked = True
+                                                            dialog.btnAddProg.PerformClick()
+                                                            dialog.Close()
                                                         End Sub)
-            Assert.Equal({"Path or Name problem"}, panel.Messages)
+            Assert.Equal({"Path or Name problem", "Custom IP or Range problem"}, panel.Messages)
             Assert.Equal(before, panel.Form.lvProg.Items.Count)
         End Using
     End Sub
@@ -89,17 +94,23 @@ Public Class FirewallTests
             panel.ClickWithDialog(panel.Form.miAddPort, Sub(f)
                                                             Dim dialog As Port = CType(f, Port)
                                                             dialog.txtRule.Text = "Test port"
-                                                            dialog.txtPort.Text = "4711"
+                                                            dialog.txtPort.Text = "http"
                                                             dialog.cmbProt1.Text = "UDP"
                                                             dialog.rb1.Checked = True
+                                                            dialog.btnAddPort.PerformClick()
+                                                            dialog.txtPort.Text = "4711"
                                                             dialog.btnAddPort.PerformClick()
                                                         End Sub)
             Dim row As ListViewItem = panel.Form.lvPort.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "4711")
             Assert.Equal(New String() {"Test port", "4711", "UDP", "LocalSubnet", "Enabled"}, row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray())
+            ' A port number that is not a number is reported.
+            Assert.Contains("""http""", Assert.Single(panel.Messages))
+            panel.Messages.Clear()
 
             panel.ClickWithDialog(panel.Form.miAddPort, Sub(f)
                                                             CType(f, Port).txtRule.Text = "No port number"
                                                             CType(f, Port).btnAddPort.PerformClick()
+                                                            f.Close()
                                                         End Sub)
             Assert.Equal({"Information missing"}, panel.Messages)
 

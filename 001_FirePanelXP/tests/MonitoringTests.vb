@@ -73,6 +73,14 @@ Public Class MonitoringTests
             panel.Form.lvSess.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "INFO-EVENTS-LOST").Selected = True
             panel.Form.miSourceIP.PerformClick()
             Assert.Equal("10.0.0.8", Clipboard.GetText())
+
+            ' Just over 100 rows with the header: the header is still left out.
+            Dim header As String = String.Join(vbLf, File.ReadAllLines(log).Take(5)) & vbLf
+            File.WriteAllText(log, header & String.Concat(Enumerable.Range(1, 97).Select(Function(i) Date.Today.AddSeconds(36000 + i).ToString("yyyy-MM-dd HH:mm:ss") & " DROP TCP 10.0.1.1 10.0.1.2 1005 80 40" & vbLf)))
+            panel.Tab("Stats")
+            panel.Tab("Sessions")
+            Assert.Equal(Date.Today.AddSeconds(36097).ToString("HH:mm:ss"), panel.Form.lvSess.Items(0).Text)
+            Assert.All(panel.Rows(panel.Form.lvSess), Sub(r) Assert.Equal("DROP", r(1)))
         End Using
     End Sub
 
@@ -163,7 +171,7 @@ Public Class MonitoringTests
                 Assert.Equal("Version: " & current, panel.Form.lVersion.Text)
                 For Each check In {(current & "1", "Update to version " & current & "1 declined at: "),
                                    (current, "There is currently no update."),
-                                   (current.Substring(0, current.Length - 1), "Your build is newer than the current release.")}
+                                   ("0." & current, "Your build is newer than the current release.")}
                     File.WriteAllText(updater, check.Item1 & vbLf & "http://127.0.0.1:18080/setup.exe" & vbLf & "setup.exe" & vbLf)
                     panel.Form.btnUpdate.PerformClick()
                     Assert.StartsWith(check.Item2, panel.Form.lUpdate.Text)

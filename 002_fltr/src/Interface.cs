@@ -71,9 +71,10 @@ namespace fltr {
 		private const int PF_IPV4 = 0;
 
 		/// <summary>
-		/// Frees the interface handle.
+		/// Frees the handle slot when the instance is collected; the filter interface itself is
+		/// deleted by FilterC.CloseController.
 		/// </summary>
-		protected unsafe void finalize()
+		unsafe ~Interface()
 		{	
 			// The handle slot is only freed when one was allocated, so an instance that never got
 			// a handle is left alone.
