@@ -8,6 +8,8 @@ Imports System.Security.Principal
 Imports System.ServiceProcess
 Imports Microsoft.Win32
 Imports System.Runtime.InteropServices
+Imports System.ComponentModel
+Imports System.Xml.Serialization
 
 Imports NetFwTypeLib                'Used for the Windows firewall interop
 
