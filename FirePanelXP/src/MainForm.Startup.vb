@@ -448,7 +448,7 @@ Partial Public Class MainForm
                     Try
                         fName = pid.MainModule.FileName   ' NOTE: reads the filename from Process pid!
                         'Get icon
-                        hImgSmall = SHGetFileInfo(fName, 0, shfi, Marshal.SizeOf(shfi), &H100 Or &H1)
+                        hImgSmall = SHGetFileInfo(fName, 0, shfi, Marshal.SizeOf(shfi), SHGFI_ICON Or SHGFI_SMALLICON)
                         'Convert the hIcon member to a Drawing.Icon object
                         icon1 = Drawing.Icon.FromHandle(shfi.hIcon)
                         ' Add that image to imagelist1

@@ -190,9 +190,8 @@ Partial Public Class MainForm
             For Each app As INetFwAuthorizedApplication In oProfile.AuthorizedApplications
                 Try
                     fName = app.ProcessImageFileName
-                    ' &H101 asks for the icon in its small size. Marshal.SizeOf passes the
-                    ' structure size the call expects.
-                    hImgSmall = SHGetFileInfo(fName, 0, shinfo, Marshal.SizeOf(shinfo), &H101) 'icon, small icon
+                    ' Marshal.SizeOf passes the structure size the call expects.
+                    hImgSmall = SHGetFileInfo(fName, 0, shinfo, Marshal.SizeOf(shinfo), SHGFI_ICON Or SHGFI_SMALLICON)
                     Dim myIcon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(shinfo.hIcon)
                     ImageList3.Images.Add(myIcon)
                     _currentItem = lvProg.Items.Add(app.Name, nIndex2)
