@@ -334,7 +334,7 @@ Partial Public Class MainForm
                 _currentItem = lvSess.Items.Insert(0, lineoflogs(1))
                 _currentItem.SubItems.Add(lineoflogs(2))
                 Try
-                    If lineoflogs(2).ToString <> "INFO-EVENTS-LOST" Then
+                    If lineoflogs(2) <> "INFO-EVENTS-LOST" Then
                         _currentItem.SubItems.Add(lineoflogs(3))        'SRC-IP
                         _currentItem.SubItems.Add(lineoflogs(4))        'DST-IP
                         _currentItem.SubItems.Add(lineoflogs(6))        'SRC-PORT
@@ -455,25 +455,25 @@ Partial Public Class MainForm
                         ImageList1.Images.Add(icon1)
                         'Add  a child node to this node in the tree
                         node = tvConn.Nodes.Add(pid.Id.ToString & " " & pid.MainModule.FileName)
-                        node.ImageIndex = CInt(nIndex)
-                        node.SelectedImageIndex = CInt(nIndex)
+                        node.ImageIndex = nIndex
+                        node.SelectedImageIndex = nIndex
                     Catch e2 As Exception
                         ImageList1.Images.Add(ImageList2.Images(0))
                         'Add  a child node to this node in the tree
                         node = tvConn.Nodes.Add(pid.Id.ToString & " " & pid.ProcessName)
-                        node.ImageIndex = CInt(nIndex)
-                        node.SelectedImageIndex = CInt(nIndex)
+                        node.ImageIndex = nIndex
+                        node.SelectedImageIndex = nIndex
                     End Try
                     If Not local(0).StartsWith("[") Then
                         If remote(0) = "*" Or remote(0) = "0.0.0.0" Or remote(1) = "*" Or remote(1) = "0" Then
                             node = node.Nodes.Add(lineoflogs(0) & "  " & lineoflogs(1))
-                            node.ImageIndex = CInt(nIndex)
-                            node.SelectedImageIndex = CInt(nIndex)
+                            node.ImageIndex = nIndex
+                            node.SelectedImageIndex = nIndex
 
                         Else
                             node = node.Nodes.Add(lineoflogs(0) & "  " & lineoflogs(1) & "       Connected to -->   " & lineoflogs(2))
-                            node.ImageIndex = CInt(nIndex)
-                            node.SelectedImageIndex = CInt(nIndex)
+                            node.ImageIndex = nIndex
+                            node.SelectedImageIndex = nIndex
                         End If
                     End If
                     nIndex += 1 'Increment the index of this picture is not seen before

@@ -100,8 +100,8 @@ Partial Public Class MainForm
                         lineoflogs(1) = lineoflogs(0)
                         lineoflogs(0) = "-"
                     End If
-                    lvw5 = lvSys.Items.Add(lineoflogs(0).ToString)
-                    lvw5.SubItems.Add(lineoflogs(1).ToString)
+                    lvw5 = lvSys.Items.Add(lineoflogs(0))
+                    lvw5.SubItems.Add(lineoflogs(1))
                 Catch ex As Exception
                 End Try
                 ' The bar starts at 28 and rises by 2 per row, so it only takes even values and
@@ -213,7 +213,7 @@ Partial Public Class MainForm
                         _currentItem.SubItems.Add("LocalSubnet")
                     Case NET_FW_SCOPE_.NET_FW_SCOPE_CUSTOM
 
-                        _currentItem.SubItems.Add(app.RemoteAddresses.ToString)
+                        _currentItem.SubItems.Add(app.RemoteAddresses)
                 End Select
                 Select Case app.Enabled
                     Case False
@@ -254,7 +254,7 @@ Partial Public Class MainForm
                     Case NET_FW_SCOPE_.NET_FW_SCOPE_LOCAL_SUBNET
                         _selectedItem.SubItems.Add("LocalSubnet")
                     Case NET_FW_SCOPE_.NET_FW_SCOPE_CUSTOM
-                        _selectedItem.SubItems.Add(port.RemoteAddresses.ToString)
+                        _selectedItem.SubItems.Add(port.RemoteAddresses)
                 End Select
                 Select Case port.Enabled
                     Case False
@@ -287,7 +287,7 @@ Partial Public Class MainForm
                     Case NET_FW_SCOPE_.NET_FW_SCOPE_LOCAL_SUBNET
                         _currentItem.SubItems.Add("LocalSubnet")
                     Case NET_FW_SCOPE_.NET_FW_SCOPE_CUSTOM
-                        _currentItem.SubItems.Add(serv.RemoteAddresses.ToString)
+                        _currentItem.SubItems.Add(serv.RemoteAddresses)
                 End Select
                 Select Case serv.Enabled
                     Case False

@@ -158,8 +158,8 @@ Partial Public Class MainForm
     ) As IntPtr
 
     'Declarations
-    Dim nIndex As Object = 0
-    Dim nIndex2 As Object = 0
+    Dim nIndex As Integer = 0
+    Dim nIndex2 As Integer = 0
     '--------------------------------------------------------- End Code 1 of 3 ----------------------------------------
 
     '------------------------------------------------ Progress bar sniffing code 1 of 5 --------------------------------------

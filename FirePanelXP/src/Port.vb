@@ -34,13 +34,11 @@ Public Class Port
                     currentPort.RemoteAddresses() = txtCustom.Text
                 End If
 
-                Dim ptcl As String
-                ptcl = cmbProt1.Text
                 ' The combo box is editable, so any text other than exactly "TCP" or "UDP" leaves
                 ' Protocol as created.
-                If ptcl = "TCP" Then
+                If cmbProt1.Text = "TCP" Then
                     currentPort.Protocol() = NetFwTypeLib.NET_FW_IP_PROTOCOL_.NET_FW_IP_PROTOCOL_TCP
-                ElseIf ptcl = "UDP" Then
+                ElseIf cmbProt1.Text = "UDP" Then
                     currentPort.Protocol() = NetFwTypeLib.NET_FW_IP_PROTOCOL_.NET_FW_IP_PROTOCOL_UDP
                 End If
                 'add the port to the collection      

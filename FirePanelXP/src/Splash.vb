@@ -14,42 +14,27 @@ Public NotInheritable Class XPSP2Wrapper
     ''' cannot be created here.
     ''' </summary>
     Public Shared Function GetFwMgr() As INetFwMgr
-        Dim returnValue As INetFwMgr
-        Dim res As Object
-        res = CreateObject("HNetCfg.FwMgr")
-        returnValue = DirectCast(res, INetFwMgr)
-        Return returnValue
+        Return DirectCast(CreateObject("HNetCfg.FwMgr"), INetFwMgr)
     End Function
 
     ''' <summary>
     ''' Creates a new manager on every call and returns the profile in effect at that moment.
     ''' </summary>
     Public Shared Function GetProfile() As INetFwProfile
-        Dim fwMgr As INetFwMgr = GetFwMgr()
-        Dim fwPolicy As INetFwPolicy = fwMgr.LocalPolicy
-        Dim currentProfile As INetFwProfile = fwPolicy.CurrentProfile
-        Return currentProfile
+        Return GetFwMgr().LocalPolicy.CurrentProfile
     End Function
 
     'INetFwAuthorizedApplication type requires either Name or ProcessImageFileName properties 
     'to be set before it can be added to the Authorized applcations collection.
     Public Shared Function CreateAuthorizedApplication() As INetFwAuthorizedApplication
         ' The new entry is not attached to the firewall until it is added to a collection.
-        Dim returnValue As INetFwAuthorizedApplication
-        Dim res As Object
-        res = CreateObject("HNetCfg.FwAuthorizedApplication")
-        returnValue = DirectCast(res, INetFwAuthorizedApplication)
-        Return returnValue
+        Return DirectCast(CreateObject("HNetCfg.FwAuthorizedApplication"), INetFwAuthorizedApplication)
     End Function
 
     'INetFwOpenPort type requires Port to be set before it can be added to 
     'the GloballyOpenPorts collection.
     Public Shared Function CreateOpenPort() As INetFwOpenPort
-        Dim returnValue As INetFwOpenPort
-        Dim res As Object
-        res = CreateObject("HNetCfg.FWOpenPort")
-        returnValue = DirectCast(res, INetFwOpenPort)
-        Return returnValue
+        Return DirectCast(CreateObject("HNetCfg.FWOpenPort"), INetFwOpenPort)
     End Function
 
 End Class

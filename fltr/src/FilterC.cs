@@ -39,7 +39,7 @@ namespace fltr {
 			else 
 			{
 				inter = new Interface();
-				if((int)inter.Create(ip) != 0)
+				if(inter.Create(ip) != 0)
 				{
 					return -1;
 				}

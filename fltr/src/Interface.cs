@@ -82,8 +82,7 @@ namespace fltr {
 			{
 				// hInterface points to memory from the unmanaged heap that stores the filter
 				// handle, so the slot itself is released with FreeHGlobal.
-				IntPtr pw = new IntPtr( (void **) this.hInterface );
-				Marshal.FreeHGlobal(pw);			
+				Marshal.FreeHGlobal(new IntPtr(hInterface));
 			}
 		}
 	} //end of Interface class
