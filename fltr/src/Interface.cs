@@ -10,21 +10,21 @@ using System.Security;
 class Module
 {
 	[DllImport("iphlpapi.dll", SetLastError=true)]
-	public static extern unsafe uint PfDeleteInterface(void *p0);
+	public static extern unsafe uint PfDeleteInterface(void *pInterface);
 	[DllImport("iphlpapi.dll", SetLastError=true)]
-	public static extern unsafe uint PfBindInterfaceToIPAddress(void *p0, int p1, byte *p2);
+	public static extern unsafe uint PfBindInterfaceToIPAddress(void *pInterface, int addressType, byte *address);
 	[DllImport("iphlpapi.dll", SetLastError=true)]
-	public static extern unsafe uint PfCreateInterface(uint p0, int p1, int p2, int p3, int p4, void ** p5);
+	public static extern unsafe uint PfCreateInterface(uint name, int inAction, int outAction, int useLog, int mustBeUnique, void ** ppInterface);
 	[DllImport("iphlpapi.dll", SetLastError=true)]
-	public static extern unsafe uint PfAddFiltersToInterface(void *p0, uint p1, _PF_FILTER_DESCRIPTOR *p2, uint p3, _PF_FILTER_DESCRIPTOR *p4, void ** p5);
+	public static extern unsafe uint PfAddFiltersToInterface(void *pInterface, uint inFilterCount, _PF_FILTER_DESCRIPTOR *inFilters, uint outFilterCount, _PF_FILTER_DESCRIPTOR *outFilters, void ** filterHandles);
 	[DllImport("iphlpapi.dll", SetLastError=true)]
-	public static extern unsafe uint PfAddGlobalFilterToInterface(void *p0, int p1);
+	public static extern unsafe uint PfAddGlobalFilterToInterface(void *pInterface, int globalFilter);
 	[DllImport("iphlpapi.dll", SetLastError=true)]
-	public static extern unsafe uint PfRemoveFiltersFromInterface(void *p0, uint p1, _PF_FILTER_DESCRIPTOR *p2, uint p3, _PF_FILTER_DESCRIPTOR *p4);
+	public static extern unsafe uint PfRemoveFiltersFromInterface(void *pInterface, uint inFilterCount, _PF_FILTER_DESCRIPTOR *inFilters, uint outFilterCount, _PF_FILTER_DESCRIPTOR *outFilters);
 	[DllImport("iphlpapi.dll", SetLastError=true)]
-	public static extern unsafe uint PfRemoveGlobalFilterFromInterface(void *p0, int p1);
+	public static extern unsafe uint PfRemoveGlobalFilterFromInterface(void *pInterface, int globalFilter);
 	[DllImport("iphlpapi.dll", SetLastError=true)]
-	public static extern unsafe uint PfUnBindInterface(void *p0);
+	public static extern unsafe uint PfUnBindInterface(void *pInterface);
 }// end of class Module
 
 namespace fltr {
