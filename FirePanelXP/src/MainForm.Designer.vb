@@ -93,7 +93,7 @@ Partial Public Class MainForm
         Me.OutboundSourceQuenchBox = New System.Windows.Forms.CheckBox()
         Me.RedirectBox = New System.Windows.Forms.CheckBox()
         Me.cbAIMR = New System.Windows.Forms.CheckBox()
-        Me.ExceptionsAllowedBox = New System.Windows.Forms.CheckBox()
+        Me.ExceptionsNotAllowedBox = New System.Windows.Forms.CheckBox()
         Me.cbFE = New System.Windows.Forms.CheckBox()
         Me.cbND = New System.Windows.Forms.CheckBox()
         Me.Label10 = New System.Windows.Forms.Label()
@@ -644,7 +644,7 @@ Partial Public Class MainForm
         Me.TabPage4.Controls.Add(Me.OutboundSourceQuenchBox)
         Me.TabPage4.Controls.Add(Me.RedirectBox)
         Me.TabPage4.Controls.Add(Me.cbAIMR)
-        Me.TabPage4.Controls.Add(Me.ExceptionsAllowedBox)
+        Me.TabPage4.Controls.Add(Me.ExceptionsNotAllowedBox)
         Me.TabPage4.Controls.Add(Me.cbFE)
         Me.TabPage4.Controls.Add(Me.cbND)
         Me.TabPage4.Controls.Add(Me.Label10)
@@ -759,15 +759,15 @@ Partial Public Class MainForm
         Me.cbAIMR.TabIndex = 44
         Me.cbAIMR.Text = "Allow Inbound Mask Request"
         '
-        'ExceptionsAllowedBox
+        'ExceptionsNotAllowedBox
         '
-        Me.ExceptionsAllowedBox.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.ExceptionsAllowedBox.Font = New System.Drawing.Font("Lucida Sans Unicode", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ExceptionsAllowedBox.Location = New System.Drawing.Point(32, 64)
-        Me.ExceptionsAllowedBox.Name = "ExceptionsAllowedBox"
-        Me.ExceptionsAllowedBox.Size = New System.Drawing.Size(400, 16)
-        Me.ExceptionsAllowedBox.TabIndex = 43
-        Me.ExceptionsAllowedBox.Text = "Do Not Allow Exceptions"
+        Me.ExceptionsNotAllowedBox.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.ExceptionsNotAllowedBox.Font = New System.Drawing.Font("Lucida Sans Unicode", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ExceptionsNotAllowedBox.Location = New System.Drawing.Point(32, 64)
+        Me.ExceptionsNotAllowedBox.Name = "ExceptionsNotAllowedBox"
+        Me.ExceptionsNotAllowedBox.Size = New System.Drawing.Size(400, 16)
+        Me.ExceptionsNotAllowedBox.TabIndex = 43
+        Me.ExceptionsNotAllowedBox.Text = "Do Not Allow Exceptions"
         '
         'cbFE
         '

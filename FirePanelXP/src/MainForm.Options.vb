@@ -41,8 +41,8 @@ Partial Public Class MainForm
     ''' there is no separate apply step. A failing COM write surfaces as an exception out of the
     ''' handler.
     ''' </summary>
-    Private Sub cbEA_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExceptionsAllowedBox.CheckedChanged
-        If ExceptionsAllowedBox.Checked = True Then
+    Private Sub ExceptionsNotAllowedBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExceptionsNotAllowedBox.CheckedChanged
+        If ExceptionsNotAllowedBox.Checked = True Then
             oProfile.ExceptionsNotAllowed = True
         Else
             oProfile.ExceptionsNotAllowed = False

@@ -157,14 +157,14 @@ Partial Public Class MainForm
 
     Public Sub turnonlogging()
         Try
-            Dim p5 As New Process
-            p5.StartInfo.UseShellExecute = False
-            p5.StartInfo.CreateNoWindow = True
-            p5.StartInfo.RedirectStandardOutput = True
-            p5.StartInfo.FileName = "netsh.exe"
-            p5.StartInfo.Arguments = "firewall set logging %windir%\pfirewall.log 1024 ENABLE ENABLE"
-            p5.Start()
-            p5.WaitForExit()
+            Dim netshProcess As New Process
+            netshProcess.StartInfo.UseShellExecute = False
+            netshProcess.StartInfo.CreateNoWindow = True
+            netshProcess.StartInfo.RedirectStandardOutput = True
+            netshProcess.StartInfo.FileName = "netsh.exe"
+            netshProcess.StartInfo.Arguments = "firewall set logging %windir%\pfirewall.log 1024 ENABLE ENABLE"
+            netshProcess.Start()
+            netshProcess.WaitForExit()
         Catch ex As Exception
         End Try
     End Sub
@@ -188,33 +188,33 @@ Partial Public Class MainForm
             updater.DownloadFile(System.Configuration.ConfigurationManager.AppSettings("UpdateUrl"), "updater.txt")
 
             FileOpen(2, "updater.txt", OpenMode.Input, OpenAccess.Read, OpenShare.Default)
-            Dim strComParser20 As String = LineInput(2)
-            Dim strComParser20b As String = LineInput(2)
-            Dim strComParser20c As String = LineInput(2)
+            Dim latestVersion As String = LineInput(2)
+            Dim downloadUrl As String = LineInput(2)
+            Dim setupFile As String = LineInput(2)
             FileClose(2)
 
-            If New Version(strComParser20) > New Version(Application.ProductVersion) Then
+            If New Version(latestVersion) > New Version(Application.ProductVersion) Then
                 'a newer version is available...prompt user to download
-                Dim V As New System.Net.WebClient
+                Dim downloader As New System.Net.WebClient
                 Try
-                    Dim answer As MsgBoxResult = MsgBox("Version " & strComParser20 & " is available..." & vbNewLine & _
+                    Dim answer As MsgBoxResult = MsgBox("Version " & latestVersion & " is available..." & vbNewLine & _
                                                 "Would you like to install now?", MsgBoxStyle.YesNo)
                     If answer = MsgBoxResult.Yes Then
                         'the download is kept in the current folder under its bare file name, and started from there
-                        strComParser20c = Path.GetFullPath(Path.GetFileName(strComParser20c))
-                        V.DownloadFile(strComParser20b, strComParser20c)
-                        Process.Start(strComParser20c)
+                        setupFile = Path.GetFullPath(Path.GetFileName(setupFile))
+                        downloader.DownloadFile(downloadUrl, setupFile)
+                        Process.Start(setupFile)
                         [Override] = True
                         Me.Close()
                     Else
-                        lUpdate.Text = "Update to version " & strComParser20 & " declined at: " & Date.Now
+                        lUpdate.Text = "Update to version " & latestVersion & " declined at: " & Date.Now
                     End If
                 Catch ex As Exception
                     lUpdate.Text = "Error retrieving update info."
                 End Try
-            ElseIf New Version(strComParser20) = New Version(Application.ProductVersion) Then
+            ElseIf New Version(latestVersion) = New Version(Application.ProductVersion) Then
                 lUpdate.Text = "There is currently no update."
-            ElseIf New Version(strComParser20) < New Version(Application.ProductVersion) Then
+            ElseIf New Version(latestVersion) < New Version(Application.ProductVersion) Then
                 lUpdate.Text = "Your build is newer than the current release."
             Else
                 lUpdate.Text = "Error retrieving update info."
@@ -317,13 +317,13 @@ Partial Public Class MainForm
             _fileWatcher.EnableRaisingEvents = False
             lvSess.Items.Clear()
             ' Open the stream and read it back.
-            Dim fs2 As New FileStream(windir & "\pfirewall.log", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            Dim sws As New StreamReader(fs2)
-            strlog = sws.ReadToEnd
+            Dim logStream As New FileStream(windir & "\pfirewall.log", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+            Dim logReader As New StreamReader(logStream)
+            strlog = logReader.ReadToEnd
 
-            position = fs2.Position
+            position = logStream.Position
             rows = Split(strlog, vbLf) 'separates each row as an element of the array
-            sws.Close()
+            logReader.Close()
             first = 6  'start at 6 to get rid of headers, on every read
             last = (rows.Length - 2)
             If last - 99 > first Then
@@ -390,7 +390,7 @@ Partial Public Class MainForm
             UpdateProgressBar.Visible = True
             UpdateProgressBar.Value = 32
             'Reset the index for the listview
-            nIndex = 0
+            connectionIconIndex = 0
 
             'Create instance structures
             shfi = New SHFILEINFO
@@ -410,21 +410,21 @@ Partial Public Class MainForm
             _netstatProcess.StartInfo.FileName = "netstat.exe"
             _netstatProcess.StartInfo.Arguments = "-ano"
             _netstatProcess.Start()
-            output22 = _netstatProcess.StandardOutput.ReadToEnd
+            netstatOutput = _netstatProcess.StandardOutput.ReadToEnd
             _netstatProcess.WaitForExit(5000)
-            rows22 = Split(output22, vbLf)
+            netstatRows = Split(netstatOutput, vbLf)
             tvConn.Nodes.Clear()
-            For _connectionRow = 4 To rows22.Length - 2 'for each row
+            For _connectionRow = 4 To netstatRows.Length - 2 'for each row
                 Dim position As Integer = 999
-                stroutput22 = rows22(_connectionRow).Trim()
-                stroutput22 = Regex.Replace(stroutput22, "\s{1,1}", "_", RegexOptions.IgnorePatternWhitespace)
-                stroutput22 = Regex.Replace(stroutput22, "_{2,}", "=")
-                lineoflogs = stroutput22.Split(New Char() {"="c}) 'creates array of columns
+                netstatRow = netstatRows(_connectionRow).Trim()
+                netstatRow = Regex.Replace(netstatRow, "\s{1,1}", "_", RegexOptions.IgnorePatternWhitespace)
+                netstatRow = Regex.Replace(netstatRow, "_{2,}", "=")
+                lineoflogs = netstatRow.Split(New Char() {"="c}) 'creates array of columns
                 'If Column 3+ is not a valid PID then a single "_ " (ie: TCP 127.0.0.1:1029 Listening) exists and PID <> localIpAddress:Port
-                Try : pid = Process.GetProcessById(CInt(lineoflogs(4)))
+                Try : ownerProcess = Process.GetProcessById(CInt(lineoflogs(4)))
                 Catch ex As Exception
                     'a process that has ended since netstat ran is left out
-                    Try : pid = Process.GetProcessById(CInt(lineoflogs(3)))
+                    Try : ownerProcess = Process.GetProcessById(CInt(lineoflogs(3)))
                     Catch ex2 As Exception : Continue For
                     End Try
                 End Try
@@ -432,11 +432,11 @@ Partial Public Class MainForm
                 'Check Nodes here and add if needed
                 For Each node In tvConn.Nodes
                     Try
-                        If node.Text = pid.Id.ToString & " " & pid.MainModule.FileName Then
+                        If node.Text = ownerProcess.Id.ToString & " " & ownerProcess.MainModule.FileName Then
                             position = node.Index
                         End If
                     Catch ex As Exception
-                        If node.Text = pid.Id.ToString & " " & pid.ProcessName Then
+                        If node.Text = ownerProcess.Id.ToString & " " & ownerProcess.ProcessName Then
                             position = node.Index
                         End If
                     End Try
@@ -446,7 +446,7 @@ Partial Public Class MainForm
                 remote = lineoflogs(2).Split(New Char() {":"c})
                 If position = 999 Then
                     Try
-                        fName = pid.MainModule.FileName   ' NOTE: reads the filename from Process pid!
+                        fName = ownerProcess.MainModule.FileName
                         'Get icon
                         hImgSmall = SHGetFileInfo(fName, 0, shfi, Marshal.SizeOf(shfi), SHGFI_ICON Or SHGFI_SMALLICON)
                         'Convert the hIcon member to a Drawing.Icon object
@@ -454,29 +454,29 @@ Partial Public Class MainForm
                         ' Add that image to imagelist1
                         ImageList1.Images.Add(icon1)
                         'Add  a child node to this node in the tree
-                        node = tvConn.Nodes.Add(pid.Id.ToString & " " & pid.MainModule.FileName)
-                        node.ImageIndex = nIndex
-                        node.SelectedImageIndex = nIndex
+                        node = tvConn.Nodes.Add(ownerProcess.Id.ToString & " " & ownerProcess.MainModule.FileName)
+                        node.ImageIndex = connectionIconIndex
+                        node.SelectedImageIndex = connectionIconIndex
                     Catch e2 As Exception
                         ImageList1.Images.Add(ImageList2.Images(0))
                         'Add  a child node to this node in the tree
-                        node = tvConn.Nodes.Add(pid.Id.ToString & " " & pid.ProcessName)
-                        node.ImageIndex = nIndex
-                        node.SelectedImageIndex = nIndex
+                        node = tvConn.Nodes.Add(ownerProcess.Id.ToString & " " & ownerProcess.ProcessName)
+                        node.ImageIndex = connectionIconIndex
+                        node.SelectedImageIndex = connectionIconIndex
                     End Try
                     If Not local(0).StartsWith("[") Then
                         If remote(0) = "*" Or remote(0) = "0.0.0.0" Or remote(1) = "*" Or remote(1) = "0" Then
                             node = node.Nodes.Add(lineoflogs(0) & "  " & lineoflogs(1))
-                            node.ImageIndex = nIndex
-                            node.SelectedImageIndex = nIndex
+                            node.ImageIndex = connectionIconIndex
+                            node.SelectedImageIndex = connectionIconIndex
 
                         Else
                             node = node.Nodes.Add(lineoflogs(0) & "  " & lineoflogs(1) & "       Connected to -->   " & lineoflogs(2))
-                            node.ImageIndex = nIndex
-                            node.SelectedImageIndex = nIndex
+                            node.ImageIndex = connectionIconIndex
+                            node.SelectedImageIndex = connectionIconIndex
                         End If
                     End If
-                    nIndex += 1 'Increment the index of this picture is not seen before
+                    connectionIconIndex += 1 'Increment the index of this picture is not seen before
                 Else
                     node = tvConn.Nodes.Item(position)
                     If Not local(0).StartsWith("[") Then
@@ -500,7 +500,7 @@ Partial Public Class MainForm
             rows = Nothing
             lineoflogs = Nothing
             stroutput = Nothing
-            output22 = Nothing
+            netstatOutput = Nothing
             node = Nothing
             UpdateProgressBar.Visible = False
         Catch ex As Exception

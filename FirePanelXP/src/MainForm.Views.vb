@@ -66,7 +66,7 @@ Partial Public Class MainForm
     End Sub
     Private Sub systeminfo() ' display system settings
         Cursor = Cursors.WaitCursor
-        Dim lvw5 As ListViewItem
+        Dim propertyItem As ListViewItem
         Try 'systeminfo is a command prompt command
             UpdateProgressBar.Visible = True
             UpdateProgressBar.Value = 28 'this method runs systeminfo through System.Diagnostics separating the result
@@ -100,8 +100,8 @@ Partial Public Class MainForm
                         lineoflogs(1) = lineoflogs(0)
                         lineoflogs(0) = "-"
                     End If
-                    lvw5 = lvSys.Items.Add(lineoflogs(0))
-                    lvw5.SubItems.Add(lineoflogs(1))
+                    propertyItem = lvSys.Items.Add(lineoflogs(0))
+                    propertyItem.SubItems.Add(lineoflogs(1))
                 Catch ex As Exception
                 End Try
                 ' The bar starts at 28 and rises by 2 per row, so it only takes even values and
@@ -138,7 +138,7 @@ Partial Public Class MainForm
                 cbFE.Checked = True
             End If
             If oProfile.ExceptionsNotAllowed = True Then
-                ExceptionsAllowedBox.Checked = True
+                ExceptionsNotAllowedBox.Checked = True
             End If
             If oProfile.IcmpSettings.AllowInboundEchoRequest = True Then
                 cbAIER.Checked = True
@@ -176,9 +176,9 @@ Partial Public Class MainForm
     Public Sub Programs() 'allows the user to view the applications allowed throught the firewall
         Dim bEnabled As Boolean = True
         Try
-            nIndex2 = 0
+            programIconIndex = 0
             Dim shinfo As SHFILEINFO = New SHFILEINFO()
-            ' Images are cleared so that each item's image index, nIndex2, lines up with the
+            ' Images are cleared so that each item's image index, programIconIndex, lines up with the
             ' position of its icon in ImageList3.
             ImageList3.Images.Clear()
             lvProg.SmallImageList = ImageList3
@@ -194,14 +194,14 @@ Partial Public Class MainForm
                     hImgSmall = SHGetFileInfo(fName, 0, shinfo, Marshal.SizeOf(shinfo), SHGFI_ICON Or SHGFI_SMALLICON)
                     Dim myIcon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(shinfo.hIcon)
                     ImageList3.Images.Add(myIcon)
-                    _currentItem = lvProg.Items.Add(app.Name, nIndex2)
-                    nIndex2 += 1
+                    _currentItem = lvProg.Items.Add(app.Name, programIconIndex)
+                    programIconIndex += 1
                 Catch ex As Exception
                     ' If the icon cannot be read, the first image of ImageList2 is added instead
                     ' and the item still gets a row.
                     ImageList3.Images.Add(ImageList2.Images(0))
-                    _currentItem = lvProg.Items.Add(app.Name, nIndex2)
-                    nIndex2 += 1
+                    _currentItem = lvProg.Items.Add(app.Name, programIconIndex)
+                    programIconIndex += 1
                 End Try
                 _currentItem.SubItems.Add(app.ProcessImageFileName)
                 Select Case app.Scope
@@ -240,29 +240,29 @@ Partial Public Class MainForm
             lvPort.LargeImageList = Nothing
             lvPort.Items.Clear()
             For Each port As INetFwOpenPort In oProfile.GloballyOpenPorts
-                _selectedItem = lvPort.Items.Add(port.Name, 0)
-                _selectedItem.SubItems.Add(port.Port.ToString)
+                _portItem = lvPort.Items.Add(port.Name, 0)
+                _portItem.SubItems.Add(port.Port.ToString)
                 Select Case port.Protocol
                     Case NET_FW_IP_PROTOCOL_.NET_FW_IP_PROTOCOL_TCP
-                        _selectedItem.SubItems.Add("TCP")
+                        _portItem.SubItems.Add("TCP")
                     Case NET_FW_IP_PROTOCOL_.NET_FW_IP_PROTOCOL_UDP
-                        _selectedItem.SubItems.Add("UDP")
+                        _portItem.SubItems.Add("UDP")
                 End Select
                 Select Case port.Scope
                     Case NET_FW_SCOPE_.NET_FW_SCOPE_ALL
-                        _selectedItem.SubItems.Add("*")
+                        _portItem.SubItems.Add("*")
                     Case NET_FW_SCOPE_.NET_FW_SCOPE_LOCAL_SUBNET
-                        _selectedItem.SubItems.Add("LocalSubnet")
+                        _portItem.SubItems.Add("LocalSubnet")
                     Case NET_FW_SCOPE_.NET_FW_SCOPE_CUSTOM
-                        _selectedItem.SubItems.Add(port.RemoteAddresses)
+                        _portItem.SubItems.Add(port.RemoteAddresses)
                 End Select
                 Select Case port.Enabled
                     Case False
-                        _selectedItem.SubItems.Add("Disabled")
-                        _selectedItem.BackColor = Color.Pink
+                        _portItem.SubItems.Add("Disabled")
+                        _portItem.BackColor = Color.Pink
                     Case bEnabled
-                        _selectedItem.SubItems.Add("Enabled")
-                        _selectedItem.BackColor = Color.LightGreen
+                        _portItem.SubItems.Add("Enabled")
+                        _portItem.BackColor = Color.LightGreen
                 End Select
             Next
             lvPort.Columns(0).Width = -2
@@ -356,10 +356,10 @@ Partial Public Class MainForm
         Try
             ' Node text must start with "PID owner" separated by single spaces. A non-numeric PID
             ' fails the Integer conversion and is silently ignored by the Catch.
-            Dim ar() As String = tvConn.SelectedNode.Text.Split(" "c)
-            Dim ProcID As Integer = ar(0)
-            Dim ProcOwner As String = ar(1)
-            Dim s As String
+            Dim nodeWords() As String = tvConn.SelectedNode.Text.Split(" "c)
+            Dim ProcID As Integer = nodeWords(0)
+            Dim ProcOwner As String = nodeWords(1)
+            Dim moduleName As String
             ' PID 0 is treated as a process that has already exited.
             If ProcID = 0 Then
                 MsgBox("Process Already Ended")
@@ -372,13 +372,13 @@ Partial Public Class MainForm
             Dim myProc As Process
             myProc = Process.GetProcessById(ProcID)
             ' MainModule can throw for processes this account cannot open; the error is then shown.
-            s = myProc.MainModule.ModuleName
+            moduleName = myProc.MainModule.ModuleName
             ' These two are refused by module name alone, wherever the executable lives.
-            If s = "lsass.exe" Or s = "svchost.exe" Then
+            If moduleName = "lsass.exe" Or moduleName = "svchost.exe" Then
                 MsgBox("Access Denied: System Service" & vbCrLf & vbCrLf & "Disable some system services, instead of killing the process")
             Else
                 myProc.Kill()
-                MsgBox(s + " killed")
+                MsgBox(moduleName + " killed")
                 ' The connection tree is rebuilt so the ended process disappears from it.
                 connections()
             End If

@@ -90,7 +90,7 @@ Partial Public Class MainForm
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents cbND As System.Windows.Forms.CheckBox
     Friend WithEvents cbFE As System.Windows.Forms.CheckBox
-    Friend WithEvents ExceptionsAllowedBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ExceptionsNotAllowedBox As System.Windows.Forms.CheckBox
     Friend WithEvents cbAIMR As System.Windows.Forms.CheckBox
     Friend WithEvents miAddProg As System.Windows.Forms.MenuItem
     Friend WithEvents RedirectBox As System.Windows.Forms.CheckBox
@@ -158,8 +158,8 @@ Partial Public Class MainForm
     ) As IntPtr
 
     'Declarations
-    Dim nIndex As Integer = 0
-    Dim nIndex2 As Integer = 0
+    Dim connectionIconIndex As Integer = 0
+    Dim programIconIndex As Integer = 0
     '--------------------------------------------------------- End Code 1 of 3 ----------------------------------------
 
     '------------------------------------------------ Progress bar sniffing code 1 of 5 --------------------------------------
@@ -189,19 +189,19 @@ Partial Public Class MainForm
     Dim _fileWatcher As New System.IO.FileSystemWatcher
     Dim _mainProcess As New Process
     Dim _netstatProcess As New Process
-    Dim pid As Process  'used for killing the process
+    Dim ownerProcess As Process  'the process that owns a connection
     Dim packetnum As Integer 'used for the graph
     Dim _currentItem As ListViewItem    'used to change the pic in lvProg
 
     '-------------GET NETWORK CONNECTIONS AND TIE THEM TO A PROCESS WITH NETSTAT AND PING------
-    Public _selectedItem As New ListViewItem   'used for the trusted programs listbox
+    Public _portItem As New ListViewItem   'used for the open ports listview
     Dim node As TreeNode
     'netstat -o variables
     Dim local, remote As String()
     Public output As String
-    Public output22 As String
-    Public stroutput22 As String
-    Public rows22 As String()
+    Public netstatOutput As String
+    Public netstatRow As String
+    Public netstatRows As String()
     'ping xp variables
     Public filename As String
     Public stroutput As String

@@ -19,9 +19,9 @@ Partial Class Port
     Friend WithEvents txtPort As System.Windows.Forms.TextBox
     Friend WithEvents txtCustom As System.Windows.Forms.TextBox
     Friend WithEvents cbEnabled As System.Windows.Forms.CheckBox
-    Friend WithEvents rb3 As System.Windows.Forms.RadioButton
-    Friend WithEvents rb2 As System.Windows.Forms.RadioButton
-    Friend WithEvents rb1 As System.Windows.Forms.RadioButton
+    Friend WithEvents CustomScopeRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents InternetScopeRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents LocalSubnetRadio As System.Windows.Forms.RadioButton
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents Label14 As System.Windows.Forms.Label
@@ -40,9 +40,9 @@ Partial Class Port
         Me.txtPort = New System.Windows.Forms.TextBox
         Me.txtCustom = New System.Windows.Forms.TextBox
         Me.cbEnabled = New System.Windows.Forms.CheckBox
-        Me.rb3 = New System.Windows.Forms.RadioButton
-        Me.rb2 = New System.Windows.Forms.RadioButton
-        Me.rb1 = New System.Windows.Forms.RadioButton
+        Me.CustomScopeRadio = New System.Windows.Forms.RadioButton
+        Me.InternetScopeRadio = New System.Windows.Forms.RadioButton
+        Me.LocalSubnetRadio = New System.Windows.Forms.RadioButton
         Me.Label13 = New System.Windows.Forms.Label
         Me.Label15 = New System.Windows.Forms.Label
         Me.Label14 = New System.Windows.Forms.Label
@@ -121,34 +121,34 @@ Partial Class Port
         Me.cbEnabled.TabIndex = 1
         Me.cbEnabled.Text = "Enabled"
         '
-        'rb3
+        'CustomScopeRadio
         '
-        Me.rb3.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.rb3.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.rb3.Location = New System.Drawing.Point(24, 216)
-        Me.rb3.Name = "rb3"
-        Me.rb3.TabIndex = 6
-        Me.rb3.Text = "Custom"
+        Me.CustomScopeRadio.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.CustomScopeRadio.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CustomScopeRadio.Location = New System.Drawing.Point(24, 216)
+        Me.CustomScopeRadio.Name = "CustomScopeRadio"
+        Me.CustomScopeRadio.TabIndex = 6
+        Me.CustomScopeRadio.Text = "Custom"
         '
-        'rb2
+        'InternetScopeRadio
         '
-        Me.rb2.Checked = True
-        Me.rb2.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.rb2.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.rb2.Location = New System.Drawing.Point(24, 192)
-        Me.rb2.Name = "rb2"
-        Me.rb2.TabIndex = 5
-        Me.rb2.TabStop = True
-        Me.rb2.Text = "Internet"
+        Me.InternetScopeRadio.Checked = True
+        Me.InternetScopeRadio.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.InternetScopeRadio.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InternetScopeRadio.Location = New System.Drawing.Point(24, 192)
+        Me.InternetScopeRadio.Name = "InternetScopeRadio"
+        Me.InternetScopeRadio.TabIndex = 5
+        Me.InternetScopeRadio.TabStop = True
+        Me.InternetScopeRadio.Text = "Internet"
         '
-        'rb1
+        'LocalSubnetRadio
         '
-        Me.rb1.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.rb1.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.rb1.Location = New System.Drawing.Point(24, 168)
-        Me.rb1.Name = "rb1"
-        Me.rb1.TabIndex = 4
-        Me.rb1.Text = "LocalSubnet"
+        Me.LocalSubnetRadio.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.LocalSubnetRadio.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LocalSubnetRadio.Location = New System.Drawing.Point(24, 168)
+        Me.LocalSubnetRadio.Name = "LocalSubnetRadio"
+        Me.LocalSubnetRadio.TabIndex = 4
+        Me.LocalSubnetRadio.Text = "LocalSubnet"
         '
         'Label13
         '
@@ -210,9 +210,9 @@ Partial Class Port
         Me.Controls.Add(Me.lcustom)
         Me.Controls.Add(Me.Label14)
         Me.Controls.Add(Me.Label15)
-        Me.Controls.Add(Me.rb1)
-        Me.Controls.Add(Me.rb2)
-        Me.Controls.Add(Me.rb3)
+        Me.Controls.Add(Me.LocalSubnetRadio)
+        Me.Controls.Add(Me.InternetScopeRadio)
+        Me.Controls.Add(Me.CustomScopeRadio)
         Me.Controls.Add(Me.cbEnabled)
         Me.Controls.Add(Me.txtCustom)
         Me.Controls.Add(Me.Label13)

@@ -1,7 +1,7 @@
 Public Class Port
-    Private Sub rb3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb3.CheckedChanged
+    Private Sub CustomScopeRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomScopeRadio.CheckedChanged
         Try
-            If rb3.Checked = True Then
+            If CustomScopeRadio.Checked = True Then
                 txtCustom.Visible = True
                 lcustom.Visible = True
             Else
@@ -14,7 +14,7 @@ Public Class Port
     End Sub
     Private Sub btnAddPort_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddPort.Click
         Try
-            If txtPort.Text.Length > 0 And cmbProt1.Text.Length > 0 And txtRule.Text.Length > 0 And (rb3.Checked = False Or txtCustom.Text.Length > 0) Then
+            If txtPort.Text.Length > 0 And cmbProt1.Text.Length > 0 And txtRule.Text.Length > 0 And (CustomScopeRadio.Checked = False Or txtCustom.Text.Length > 0) Then
                 Dim currentPort As NetFwTypeLib.INetFwOpenPort = XPSP2Wrapper.CreateOpenPort()
                 currentPort.Name() = txtRule.Text
                 ' Non-numeric text makes CInt throw; the catch shows the error, so no rule is added.
@@ -25,11 +25,11 @@ Public Class Port
                     currentPort.Enabled() = False
                 End If
 
-                If rb2.Checked = True Then
+                If InternetScopeRadio.Checked = True Then
                     currentPort.Scope() = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_ALL
-                ElseIf rb1.Checked = True Then
+                ElseIf LocalSubnetRadio.Checked = True Then
                     currentPort.Scope() = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_LOCAL_SUBNET
-                ElseIf (rb3.Checked = True And txtCustom.Text.Length > 0) Then
+                ElseIf (CustomScopeRadio.Checked = True And txtCustom.Text.Length > 0) Then
                     currentPort.Scope() = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_CUSTOM
                     currentPort.RemoteAddresses() = txtCustom.Text
                 End If

@@ -33,28 +33,28 @@ Public Class Prog
         ' A rule name and a program path must both be non-empty before anything is created.
         If txtPath.Text.Length > 0 And txtRule1.Text.Length > 0 Then
             Try
-                Dim appName As NetFwTypeLib.INetFwAuthorizedApplication
-                appName = XPSP2Wrapper.CreateAuthorizedApplication
+                Dim authorizedApp As NetFwTypeLib.INetFwAuthorizedApplication
+                authorizedApp = XPSP2Wrapper.CreateAuthorizedApplication
                 If cbEnabled1.Checked = True Then
-                    appName.Enabled = True
-                Else : appName.Enabled = False
+                    authorizedApp.Enabled = True
+                Else : authorizedApp.Enabled = False
                 End If
-                appName.IpVersion = NetFwTypeLib.NET_FW_IP_VERSION_.NET_FW_IP_VERSION_ANY
-                appName.Name = txtRule1.Text
-                appName.ProcessImageFileName = txtPath.Text
+                authorizedApp.IpVersion = NetFwTypeLib.NET_FW_IP_VERSION_.NET_FW_IP_VERSION_ANY
+                authorizedApp.Name = txtRule1.Text
+                authorizedApp.ProcessImageFileName = txtPath.Text
 
                 If InternetScopeRadio.Checked = True Then
-                    appName.Scope = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_ALL
+                    authorizedApp.Scope = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_ALL
                 ElseIf LocalSubnetRadio.Checked = True Then
-                    appName.Scope = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_LOCAL_SUBNET
+                    authorizedApp.Scope = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_LOCAL_SUBNET
                 ElseIf CustomScopeRadio.Checked = True And txtCustom1.Text.Length > 0 Then
-                    appName.Scope = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_CUSTOM
-                    appName.RemoteAddresses = txtCustom1.Text
+                    authorizedApp.Scope = NetFwTypeLib.NET_FW_SCOPE_.NET_FW_SCOPE_CUSTOM
+                    authorizedApp.RemoteAddresses = txtCustom1.Text
                 Else
                     MsgBox("Custom IP or Range problem")
                     Exit Sub
                 End If
-                MainForm.oProfile.AuthorizedApplications.Add(appName)
+                MainForm.oProfile.AuthorizedApplications.Add(authorizedApp)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub

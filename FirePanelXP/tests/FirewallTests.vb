@@ -96,7 +96,7 @@ Public Class FirewallTests
                                                             dialog.txtRule.Text = "Test port"
                                                             dialog.txtPort.Text = "http"
                                                             dialog.cmbProt1.Text = "UDP"
-                                                            dialog.rb1.Checked = True
+                                                            dialog.LocalSubnetRadio.Checked = True
                                                             dialog.btnAddPort.PerformClick()
                                                             dialog.txtPort.Text = "4711"
                                                             dialog.btnAddPort.PerformClick()
