@@ -436,6 +436,7 @@ Partial Public Class MainForm
     Private Sub miAddProg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miAddProg.Click
         Dim p As New Prog
         p.ShowDialog()  'adds an item to the programs listview
+        p.Dispose()
         ' The list is rebuilt after the dialog closes, whether or not a program was added.
         Programs()  'update the list
     End Sub
@@ -453,6 +454,7 @@ Partial Public Class MainForm
     Private Sub miAddPort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miAddPort.Click
         Dim p As New Port
         p.ShowDialog()
+        p.Dispose()
         Ports()
     End Sub
     Private Sub miRemPort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miRemPort.Click
@@ -495,6 +497,7 @@ Partial Public Class MainForm
     Private Sub miEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miEdit.Click
         Dim p As New FirewallServicesForm()
         p.ShowDialog()
+        p.Dispose()
         Services()
     End Sub
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click

@@ -73,7 +73,9 @@ Public Class FirewallTests
         Using panel As New Panel()
             panel.Tab("Programs")
             Dim before As Integer = panel.Form.lvProg.Items.Count
+            Dim shown As Form = Nothing
             panel.ClickWithDialog(panel.Form.miAddProg, Sub(f)
+                                                            shown = f
                                                             Dim dialog As Prog = CType(f, Prog)
                                                             dialog.txtPath.Text = "/opt/test/unnamed.exe"
                                                             dialog.btnAddProg.PerformClick()
@@ -84,6 +86,8 @@ Public Class FirewallTests
                                                         End Sub)
             Assert.Equal({"Path or Name problem", "Custom IP or Range problem"}, panel.Messages)
             Assert.Equal(before, panel.Form.lvProg.Items.Count)
+            ' A dialog left undisposed is finalized later and, under Mono, takes the program down.
+            Assert.True(shown.IsDisposed)
         End Using
     End Sub
 
@@ -91,7 +95,9 @@ Public Class FirewallTests
     Public Sub PortsAddRemoveAndMissingField()
         Using panel As New Panel()
             panel.Tab("Ports")
+            Dim shown As Form = Nothing
             panel.ClickWithDialog(panel.Form.miAddPort, Sub(f)
+                                                            shown = f
                                                             Dim dialog As Port = CType(f, Port)
                                                             dialog.txtRule.Text = "Test port"
                                                             dialog.txtPort.Text = "http"
@@ -105,6 +111,7 @@ Public Class FirewallTests
             Assert.Equal(New String() {"Test port", "4711", "UDP", "LocalSubnet", "Enabled"}, row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray())
             ' A port number that is not a number is reported.
             Assert.Contains("""http""", Assert.Single(panel.Messages))
+            Assert.True(shown.IsDisposed)
             panel.Messages.Clear()
 
             panel.ClickWithDialog(panel.Form.miAddPort, Sub(f)
